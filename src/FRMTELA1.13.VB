@@ -33,7 +33,7 @@ Partial Public Class FrmTela1
                             Exit Function
                         End If
                         '-----teste se número-----
-                        If (Asc(Left(TERMOX, 1)) > 47 And Asc(Left(TERMOX, 1)) < 58) Or Left(TERMOX, 1) = "." Or Left(TERMOX, 1) = "-" Then
+                        If (Asc(Strings.Left(TERMOX, 1)) > 47 And Asc(Strings.Left(TERMOX, 1)) < 58) Or Strings.Left(TERMOX, 1) = "." Or Strings.Left(TERMOX, 1) = "-" Then
                             For IND999 = 1 To Len(TERMOX)
                                 If ((Asc(Mid(TERMOX, IND999, 1)) < 48) Or (Asc(Mid(TERMOX, IND999, 1)) > 57)) And Mid(TERMOX, IND999, 1) <> "." And Mid(TERMOX, IND999, 1) <> "-" Then
                                     A = errado(33, "", i)
@@ -80,12 +80,12 @@ FIM_TERMO:
             Next
 
             '=========VERIFICACAO DE ERRO=======
-            X88 = Left(TERMOX, 1)
+            X88 = Strings.Left(TERMOX, 1)
             If X88 = "*" Or X88 = "/" Or X88 = "^" Or X88 = "%" Or X88 = "\" Then
                 A = errado(17, "", i)
                 Exit Function
             End If
-            X88 = Right(TERMOX, 1)
+            X88 = Strings.Right(TERMOX, 1)
             If X88 = "*" Or X88 = "/" Or X88 = "^" Or X88 = "%" Or X88 = "-" Or X88 = "+" Or X88 = "\" Then
                 A = errado(17, "", i)
                 Exit Function
@@ -97,7 +97,7 @@ FIM_TERMO:
             EXPR88 = tira_espaco(EXPR88)
             I88 = Xdec(calculo(EXPR88))
             If yCalc = 0 Then Exit Function
-            EXPR8 = Left(EXPR8, P88 - 1) + Str(I88) + Mid(EXPR8, P8 + 1, Len(EXPR8) - P8)
+            EXPR8 = Strings.Left(EXPR8, P88 - 1) + Str(I88) + Mid(EXPR8, P8 + 1, Len(EXPR8) - P8)
             EXPR8 = tira_espaco(EXPR8)
         Loop
         yCalc = True

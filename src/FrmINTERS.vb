@@ -433,7 +433,7 @@ Public Class FrmINTERS
     End Sub
 
     Private Sub mnPIE_Click(sender As Object, e As EventArgs) Handles mnPIE.Click
-        frmPIE.Show()
+        FrmPlaca.Show()
     End Sub
 
     Private Sub mnCores_Click(sender As Object, e As EventArgs) Handles mnCores.Click

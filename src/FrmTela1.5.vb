@@ -44,7 +44,7 @@ Partial Public Class FrmTela1
             ' "nenhuma" or a rate of 0 means no port has been configured, so error 79 is raised
             ' and False is returned.
             If NomePortaSerial = "nenhuma" Or BaudPortaSerial = 0 Then
-                A = errado(79, "", Indice_1)
+                A = errado(79, "", i)
                 Exit Function
             End If
 
@@ -67,7 +67,7 @@ Partial Public Class FrmTela1
                 P9 = InStr(2, EXPR9, "" & Chr(34) & "")
                 ' A literal without a closing quote raises error 23.
                 If P9 = 0 Then
-                    A = errado(23, "", Indice_1)
+                    A = errado(23, "", i)
                     Exit Function
                 Else
                     EXPR9 = Mid(EXPR9, 2, P9 - 1)
@@ -77,12 +77,12 @@ Partial Public Class FrmTela1
                 ' name.
                 EXPR9 = Trim(EXPR9)
                 If Len(EXPR9) < 1 Then
-                    A = errado(23, "", Indice_1)
+                    A = errado(23, "", i)
                     Exit Function
                 End If
                 A = localiza_variavel(EXPR9)
                 If XTIPOVAR <> 2 Then
-                    A = errado(35, EXPR9, Indice_1)
+                    A = errado(35, EXPR9, i)
                     Exit Function
                 End If
                 EXPR9 = VALOR_CHAR(XINDVAR)
@@ -104,7 +104,7 @@ Partial Public Class FrmTela1
             If EXPR9 <> "" Then
                 A = localiza_variavel(EXPR9)
                 If XTIPOVAR <> 2 Then
-                    A = errado(35, EXPR9, Indice_1)
+                    A = errado(35, EXPR9, i)
                     Exit Function
                 End If
                 RECEBIDO_SERIAL = MSComm1.ReadExisting
@@ -140,7 +140,7 @@ Partial Public Class FrmTela1
             ' error 24 is raised.
             P9 = InStr(1, EXPR9, ",")
             If P9 = 0 Then
-                A = errado(24, "", Indice_1)
+                A = errado(24, "", i)
                 Exit Function
             End If
             L91 = Trim(Strings.Left(EXPR9, P9 - 1))

@@ -99,9 +99,9 @@ Partial Public Class FrmTela1
             ' Each source line starts with a 4-character line number. It is kept in
             ' NUMERO_DA_LINHA because blank lines are dropped, so M indexes no longer match the
             ' source numbering.
-            Ind_Linha = Val(Left(XL, 4))
+            Ind_Linha = Val(Strings.Left(XL, 4))
 
-            XL = Right(XL, Len(XL) - 4)
+            XL = Strings.Right(XL, Len(XL) - 4)
 
             ' SENAO is written one level out so it lines up with its SE, then the margin goes back
             ' in for the else branch.
@@ -231,7 +231,7 @@ Partial Public Class FrmTela1
 
         For i = 1 To LINHA
             X99 = UCase(Trim(M(i)))
-            If (Left(X99, 3) = "SE ") Then
+            If (Strings.Left(X99, 3) = "SE ") Then
 
                 ' The limits of 300 SE blocks and 30 PARA, ENQUANTO and REPITA blocks follow the
                 ' sizes cleared in the reset loops above.
@@ -254,13 +254,13 @@ Partial Public Class FrmTela1
                     X99 = UCase(Trim(M(I99)))
                     ' The first FIMSE in the opener's column ends the search. Any SENAO in that
                     ' column before it is recorded, and the last one seen wins.
-                    If (Left(X99, 5) = "FIMSE") And (InStr(1, UCase(M(I99)), "FIMSE") = MARG9) Then
+                    If (Strings.Left(X99, 5) = "FIMSE") And (InStr(1, UCase(M(I99)), "FIMSE") = MARG9) Then
 
                         N_FIMSE(INDSE) = I99
                         Exit For
 
                     End If
-                    If (Left(X99, 5) = "SENAO" Or Left(X99, 5) = "SENÃO") And (InStr(1, UCase(M(I99)), "SENAO") = MARG9 Or InStr(1, UCase(M(I99)), "SENÃO") = MARG9) Then
+                    If (Strings.Left(X99, 5) = "SENAO" Or Strings.Left(X99, 5) = "SENÃO") And (InStr(1, UCase(M(I99)), "SENAO") = MARG9 Or InStr(1, UCase(M(I99)), "SENÃO") = MARG9) Then
 
                         N_SENAO(INDSE) = I99
 
@@ -294,7 +294,7 @@ Partial Public Class FrmTela1
         For i = 1 To LINHA
             X99 = UCase(Trim(M(i)))
 
-            If (Left(X99, 5) = "PARA ") Then
+            If (Strings.Left(X99, 5) = "PARA ") Then
 
 
                 If INDPARA = 30 Then
@@ -311,7 +311,7 @@ Partial Public Class FrmTela1
 
 
                     X99 = UCase(Trim(M(I99)))
-                    If (Left(X99, 7) = "FIMPARA") And (InStr(1, UCase(M(I99)), "FIMPARA") = MARG9) Then
+                    If (Strings.Left(X99, 7) = "FIMPARA") And (InStr(1, UCase(M(I99)), "FIMPARA") = MARG9) Then
 
                         N_FIMPARA(INDPARA) = I99
                         I999 = 1
@@ -332,7 +332,7 @@ Partial Public Class FrmTela1
         INDENQ = 0
         For i = 1 To LINHA
             X99 = UCase(Trim(M(i)))
-            If (Left(X99, 9) = "ENQUANTO ") Then
+            If (Strings.Left(X99, 9) = "ENQUANTO ") Then
 
                 If INDENQ = 30 Then
                     A = errado(42, "", i)
@@ -349,7 +349,7 @@ Partial Public Class FrmTela1
 
 
                     X99 = UCase(Trim(M(I99)))
-                    If (Left(X99, 11) = "FIMENQUANTO") And (InStr(1, UCase(M(I99)), "FIMENQUANTO") = MARG9) Then
+                    If (Strings.Left(X99, 11) = "FIMENQUANTO") And (InStr(1, UCase(M(I99)), "FIMENQUANTO") = MARG9) Then
 
                         N_FIMENQ(INDENQ) = I99
                         I999 = 1
@@ -374,7 +374,7 @@ Partial Public Class FrmTela1
             X99 = UCase(Trim(M(i)))
             ' A space is appended so a bare "REPITA" line also matches. The column search below
             ' uses "REPITA" without the space for the same reason.
-            If (Left(X99 + " ", 7) = "REPITA ") Then
+            If (Strings.Left(X99 + " ", 7) = "REPITA ") Then
 
                 If INDREP = 30 Then
                     A = errado(42, "", i)
@@ -393,7 +393,7 @@ Partial Public Class FrmTela1
                     X99 = UCase(Trim(M(I99)))
                     ' The closer must be ATEQUE or ATÉQUE followed by a space, in the same column
                     ' as REPITA.
-                    If (Left(X99, 7) = "ATEQUE " Or Left(X99, 7) = "ATÉQUE ") And (InStr(1, UCase(M(I99)), "ATEQUE") = MARG9 Or InStr(1, UCase(M(I99)), "ATÉQUE") = MARG9) Then
+                    If (Strings.Left(X99, 7) = "ATEQUE " Or Strings.Left(X99, 7) = "ATÉQUE ") And (InStr(1, UCase(M(I99)), "ATEQUE") = MARG9 Or InStr(1, UCase(M(I99)), "ATÉQUE") = MARG9) Then
 
                         N_FIMREP(INDREP) = I99
                         I999 = 1
