@@ -70,7 +70,7 @@ Partial Public Class FrmTela1
                     A = errado(23, "", i)
                     Exit Function
                 Else
-                    EXPR9 = Mid(EXPR9, 2, P9 - 1)
+                    EXPR9 = Mid(EXPR9, 2, P9 - 2)
                 End If
             Else
                 ' The padding added above is removed again by Trim when the argument is a variable
