@@ -4,8 +4,10 @@ set -euo pipefail
 cd "$(dirname "$0")/.."
 dotnet build tests/InterS30.Tests -nologo -v q
 export MONO_IOMAP=all
-runner=$(ls -d ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48)/xunit.console.exe
-run=(mono "$runner" tests/InterS30.Tests/bin/Debug/net48/InterS30.Tests.dll -noappdomain -parallel none)
+# The runner is copied beside the program, so that Application.StartupPath is the program's folder.
+out=tests/InterS30.Tests/bin/Debug/net48
+cp ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/* "$out"/
+run=(mono "$out/xunit.console.exe" "$out/InterS30.Tests.dll" -noappdomain -parallel none)
 if [ -z "${DISPLAY:-}" ]; then run=(xvfb-run -a -s "-screen 0 1280x1024x24" "${run[@]}"); fi
 set +e
 "${run[@]}" | tee /tmp/inters-tests.log
