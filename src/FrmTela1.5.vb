@@ -41,9 +41,9 @@ Partial Public Class FrmTela1
         '.........................   ABRA_SERIAL
         If COMANDO9 = "ABRA_SERIAL" Then
 
-            ' "nenhuma" or a rate of 0 means no port has been configured, so error 79 is raised
-            ' and False is returned.
-            If NomePortaSerial = "nenhuma" Or BaudPortaSerial = 0 Then
+            ' "nenhuma" (at the start), "" (after Atualizar) or a rate of 0 means no port has been
+            ' configured, so error 79 is raised and False is returned.
+            If NomePortaSerial = "nenhuma" Or NomePortaSerial = "" Or BaudPortaSerial = 0 Then
                 A = errado(79, "", i)
                 Exit Function
             End If

@@ -9,7 +9,9 @@ Imports System.Reflection
 Module Programa
     Const TODOS As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 
+    ''' <summary>The editor, shown (and so loaded) as at the program's start.</summary>
     Function Editor() As FrmINTERS
+        If Not Inter_S_3_0.My.MyProject.Forms.FrmINTERS.Visible Then Inter_S_3_0.My.MyProject.Forms.FrmINTERS.Show()
         Return Inter_S_3_0.My.MyProject.Forms.FrmINTERS
     End Function
 
