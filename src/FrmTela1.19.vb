@@ -204,34 +204,25 @@ Partial Public Class FrmTela1
                 A = SE()
             Case "SENAO", "SENÃO"
                 ' The true branch has ended: the run goes on after its FIMSE.
-                For X = 1 To INDSE
-                    If N_SENAO(X) = i Then i = N_FIMSE(X) : Exit For
-                Next
+                X = Na_Tabela(N_SENAO, INDSE)
+                If X <= INDSE Then i = N_FIMSE(X)
             Case "ENQUANTO"
                 P9 = Posicao_Faca(EXPR9)
                 If P9 = 0 Or P9 + 5 <= Len(EXPR9) Then A = errado(36, "", i) : Return True
-                For X = 1 To INDENQ
-                    If N_ENQ(X) = i Then Exit For
-                Next
+                X = Na_Tabela(N_ENQ, INDENQ)
                 If Not Condicao(Strings.Left(EXPR9, P9 - 1)) And Not errou Then i = N_FIMENQ(X)
             Case "FIMENQUANTO"
-                For X = 1 To INDENQ
-                    If N_FIMENQ(X) = i Then Exit For
-                Next
+                X = Na_Tabela(N_FIMENQ, INDENQ)
                 If X > INDENQ Then A = errado(38, "", i) : Return True
                 i = N_ENQ(X) - 1
             Case "ATEQUE", "ATÉQUE"
-                For X = 1 To INDREP
-                    If N_FIMREP(X) = i Then Exit For
-                Next
+                X = Na_Tabela(N_FIMREP, INDREP)
                 If X > INDREP Then A = errado(41, "", i) : Return True
                 If Not Condicao(EXPR9) And Not errou Then i = N_REP(X)
             Case "PARA"
                 Para()
             Case "FIMPARA"
-                For X = 1 To INDPARA
-                    If N_FIMPARA(X) = i Then Exit For
-                Next
+                X = Na_Tabela(N_FIMPARA, INDPARA)
                 If X > INDPARA Then A = errado(45, "", i) : Return True
                 i = N_PARA(X) - 1
             Case "CASO"
@@ -367,10 +358,7 @@ ERRO_EXECUCAO:
     ''' coming back from FIMPARA v grows by p. The body runs while v has not passed fim.
     ''' </summary>
     Private Sub Para()
-        Dim X As Integer
-        For X = 1 To INDPARA
-            If N_PARA(X) = i Then Exit For
-        Next
+        Dim X As Integer = Na_Tabela(N_PARA, INDPARA)
         Dim PI As Integer = InStr(1, EXPR9, "=")
         Dim PA As Integer = InStr(1, EXPR9, " ATE ")
         If PA = 0 Then PA = InStr(1, EXPR9, " ATÉ ")
@@ -414,6 +402,15 @@ ERRO_EXECUCAO:
         INDSE = INDSE - 1
         Condicao = (i = LINHA_ATUAL)
         i = LINHA_ATUAL
+    End Function
+
+    ''' <summary>The index, 1 to quantidade, of the line i in a block table; quantidade + 1 when it is not there.</summary>
+    Private Function Na_Tabela(ByVal tabela As IList, ByVal quantidade As Integer) As Integer
+        Dim X As Integer
+        For X = 1 To quantidade
+            If tabela(X) = i Then Exit For
+        Next
+        Return X
     End Function
 
     ''' <summary>Position of " FACA" (or " FAÇA") in the text, 0 when there is none.</summary>
