@@ -16,6 +16,32 @@ Public Class ExecucaoTests
     End Sub
 
     <Fact>
+    Sub Arranjo_guarda_e_escreve_seus_elementos()
+        Executa(Algoritmo("Declare Arranjo V[3] Numerico", "Declare I Numerico", "I = 2", "V[I] = 5", "V[3] = V[2] * 2", "Escreva 1, 1, V[3]"))
+        Assert.Equal("", Erro())
+        Assert.Equal(10D, CType(Campo(Tela(), "VALOR_ARRANJO_NUM"), Object(,))(1, 3))
+        Assert.Equal(3.0F, Campo(Tela(), "COLUNATUAL"))
+    End Sub
+
+    <Fact>
+    Sub Cores_do_texto_e_do_fundo()
+        Executa(Algoritmo("CorFundo Azul", "Limpa", "CoresTexto Amarelo, Vermelho", "Escreva 1, 1, ""x""", "Cortexto Verde"))
+        Dim imagem As Bitmap = Tela().pctTela.Image
+        Assert.Equal(Color.Blue.ToArgb(), imagem.GetPixel(400, 300).ToArgb())
+        Assert.Equal(Color.Red.ToArgb(), imagem.GetPixel(12, 18).ToArgb())
+        Assert.Equal(2, Campo(Tela(), "COR_DEFINIDA"))
+    End Sub
+
+    <Fact>
+    Sub Interrompa_encerra_e_ative_liga_as_leituras()
+        Executa(Algoritmo("Declare X Numerico", "Ative Digitais", "Ative Analogicas", "Desative Analogicas", "Interrompa", "X = 1"))
+        Assert.True(Terminou())
+        Assert.Equal(0, Variavel("X"))
+        Assert.True(Tela().Timer_Digital.Enabled)
+        Assert.False(Tela().Timer_analog.Enabled)
+    End Sub
+
+    <Fact>
     Sub Receba_le_um_nome_e_dois_numeros_e_escreve_a_soma()
         Executa(Algoritmo("Declare A, B, S Numerico", "Declare NOME Caractere", "Limpa", "Escreva 1, 1, ""Seu nome: """, "Receba NOME",
                           "Receba A", "Receba B", "S = A + B", "...Escreva NOME, "" soma "", S"))
