@@ -91,15 +91,16 @@ Public Class FrmINTERS
         If ofd = System.Windows.Forms.DialogResult.Cancel Then
         Else
             diretorio = OpenFileDialog1.FileName
-            ' Leaves in diretorio only the text after the last backslash, e.g. "pasta\teste.ALG3"
-            ' becomes "teste.ALG3". With no backslash the loop ends at i = -1 and the whole name
-            ' is kept.
+            ' Leaves in diretorio the folder up to and with the last "\" or "/", e.g.
+            ' "C:\pasta\teste.ALG3" becomes "C:\pasta\"; the drive is in it, so unidade is emptied.
+            ' With no separator the loop ends at i = -1 and diretorio is empty.
             For i = diretorio.Length - 1 To 0 Step -1
-                If diretorio.Substring(i, 1) = "\" Then Exit For
+                If InStr("\/", diretorio.Substring(i, 1)) > 0 Then Exit For
             Next
 
 
-            diretorio = diretorio.Substring(i + 1, diretorio.Length - i - 1)
+            diretorio = diretorio.Substring(0, i + 1)
+            unidade = ""
             nomearq = OpenFileDialog1.SafeFileName
             txtalg.Visible = False
             txtalg.SelectionStart = 0
@@ -283,7 +284,7 @@ Public Class FrmINTERS
 
         Call desabilita()
         SaveFileDialog1.Title = "Salvar arquivo *.ALG3"
-        SaveFileDialog1.InitialDirectory = unidade & diretorio & "*.ALG3"
+        SaveFileDialog1.InitialDirectory = unidade & diretorio
         SaveFileDialog1.FileName = nomearq
         SaveFileDialog1.Filter = "Algoritmo INTER-S V.3.0 (*.ALG3)|*.ALG3"
         SaveFileDialog1.FilterIndex = 1

@@ -196,7 +196,6 @@ Partial Public Class FrmTela1
             FrmPlaca.Close()
         End If
         FrmINTERS.WindowState = FormWindowState.Maximized
-        Me.Finalize()
         Close()
         FrmINTERS.Show()
         Return errado

@@ -77,7 +77,6 @@ L0:
         FrmINTERS.WindowState = FormWindowState.Maximized
         FrmINTERS.txtalg.SelectionStart = 0
         FrmINTERS.txtalg.SelectionLength = 0
-        Me.Finalize()
         Me.Close()
     End Function
 
@@ -314,7 +313,6 @@ L0:
         FrmINTERS.txtalg.SelectionStart = 0
         FrmINTERS.txtalg.SelectionLength = 0
         FrmINTERS.Show()
-        Me.Finalize()
         Me.Close()
     End Sub
     Private Sub PCTtela_MouseMove(sender As Object, e As MouseEventArgs) Handles pctTela.MouseMove

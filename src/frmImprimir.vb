@@ -27,6 +27,8 @@ Public Class frmImprimir
     End Sub
 
     Private Sub btnimprimir_Click(sender As Object, e As EventArgs) Handles btnimprimir.Click
+        ' The preview leaves its own controller on the document: printing goes through the standard one.
+        Documento.PrintController = New StandardPrintController
         Documento.Print()
         Me.Close()
     End Sub

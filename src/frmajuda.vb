@@ -849,6 +849,5 @@ Public Class frmajuda
     End Sub
 
     Private Sub frmajuda_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Closed
-        MyBase.Finalize()
     End Sub
 End Class

@@ -8,7 +8,7 @@ export MONO_IOMAP=all
 out=tests/InterS30.Tests/bin/Debug/net48
 cp ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/* "$out"/
 run=(mono "$out/xunit.console.exe" "$out/InterS30.Tests.dll" -noappdomain -parallel none)
-if [ -z "${DISPLAY:-}" ]; then run=(xvfb-run -a -s "-screen 0 1280x1024x24" "${run[@]}"); fi
+if [ -z "${DISPLAY:-}" ]; then run=(xvfb-run -a -s "-screen 0 1280x1024x24 -noreset" "${run[@]}"); fi
 # The summary decides: Mono may still fail while finalizing forms after it.
 "${run[@]}" | tee /tmp/inters-tests.log || true
 summary=$(grep -o 'Total: [0-9]*, Errors: [0-9]*, Failed: [0-9]*, Skipped: [0-9]*' /tmp/inters-tests.log | tail -1)

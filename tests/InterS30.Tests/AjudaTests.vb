@@ -16,5 +16,9 @@ Public Class AjudaTests
         Next
         Assert.Equal(62, topicos.Count)
         ajuda.Close()
+        Assert.False(ajuda.Visible)
+        Evento(Editor(), "btnajuda_Click")
+        Assert.True(Inter_S_3_0.My.MyProject.Forms.frmajuda.Visible)
+        Inter_S_3_0.My.MyProject.Forms.frmajuda.Close()
     End Sub
 End Class

@@ -7,7 +7,7 @@ Public Class EditorTests
     Private Shared Sub Responde(botao As String, Optional arquivo As String = Nothing)
         Dim relogio As New Timer With {.Interval = 200}
         AddHandler relogio.Tick, Sub()
-                                     Dim dialogo = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name.EndsWith("DialogForm") OrElse f.GetType().Name.EndsWith("MessageBoxForm"))
+                                     Dim dialogo = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) (f.GetType().Name.EndsWith("DialogForm") OrElse f.GetType().Name.EndsWith("MessageBoxForm")) AndAlso f.Controls.OfType(Of Button)().Any(Function(c) c.Text.Replace("&", "") = botao))
                                      If dialogo Is Nothing Then Exit Sub
                                      relogio.Stop()
                                      If arquivo IsNot Nothing Then dialogo.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = arquivo
@@ -36,12 +36,15 @@ Public Class EditorTests
     End Function
 
     <Fact>
-    Sub Salvar_indenta_grava_e_mostra_o_nome()
-        Dim arquivo = IO.Path.Combine(IO.Path.GetTempPath(), "salvo.ALG3")
-        IO.File.Delete(arquivo)
+    Sub Salvar_indenta_e_grava_sobre_o_arquivo_aberto_na_sua_pasta()
+        Dim arquivo = IO.Path.Combine(IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "outra")).FullName, "salvo.ALG3")
+        IO.File.WriteAllText(arquivo, "Rotina" & vbLf & "FimRotina")
+        Responde("Open", arquivo)
+        Evento(Editor(), "mnAbrir_Click")
         Editor().txtalg.Text = "rotina" & vbLf & "limpa" & vbLf & "fimrotina"
         salvou = False
-        Responde("Save", arquivo)
+        Responde("Save")
+        Responde("OK")
         Evento(Editor(), "mnSalvar_Click")
         Assert.Equal("Rotina" & vbLf & "   Limpa" & vbLf & "FimRotina" & vbLf, IO.File.ReadAllText(arquivo, Text.Encoding.Default))
         Assert.True(salvou)

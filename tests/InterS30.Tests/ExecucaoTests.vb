@@ -5,14 +5,20 @@ Public Class ExecucaoTests
     End Function
 
     <Fact>
-    Sub Soma_escreve_o_texto_e_o_numero_e_termina()
-        Executa(Algoritmo("Declare A, B Numerico", "A = 2", "B = A * 3 + 1", "Escreva 1, 1, ""Soma: "", A + B"))
+    Sub Soma_escreve_o_texto_e_o_numero_termina_e_fecha_no_ok()
+        Dim tela = Executa(Algoritmo("Declare A, B Numerico", "A = 2", "B = A * 3 + 1", "Escreva 1, 1, ""Soma: "", A + B"))
         Assert.Equal("", Erro())
         Assert.Equal(7D, Variavel("B"))
         Assert.True(Escrito(1, 1))
         Assert.True(Escrito(1, 7))
-        Assert.Equal(8.0F, Campo(Tela(), "COLUNATUAL"))
+        Assert.Equal(8.0F, Campo(tela, "COLUNATUAL"))
         Assert.True(Terminou())
+        Evento(tela, "cmdok_Click")
+        Assert.False(tela.Visible)
+        Evento(Editor(), "mnExecutar_Click")
+        Assert.NotSame(tela, Programa.Tela())
+        Assert.True(Programa.Tela().Label1.Visible)
+        Programa.Tela().Close()
     End Sub
 
     <Fact>
@@ -182,7 +188,8 @@ Public Class ExecucaoTests
     <InlineData("Graf_Posicione 1", 2, 75)>
     <InlineData("Abra_Serial", 2, 79)>
     Sub Erro_na_sua_linha(corpo As String, linha As Integer, codigo As Integer)
-        Executa(Algoritmo(corpo.Split("|"c)))
+        Dim tela = Executa(Algoritmo(corpo.Split("|"c)))
+        Assert.False(tela.Visible)
         Assert.StartsWith(linha & "|", Erro())
         Assert.Equal(Mensagem(codigo), Erro().Split("|"c)(1).Split(":"c)(0))
     End Sub

@@ -36,11 +36,15 @@ Public Class FormulariosTests
         Evento(Editor(), "mnImprimir_Click")
         Dim impressao = Inter_S_3_0.My.MyProject.Forms.frmImprimir
         Assert.Same(impressao.Documento, impressao.Previa.Document)
+        impressao.Previa.Refresh()
         Evento(impressao, "btnimprimir_Click")
         Dim limite = Now.AddSeconds(30)
         While Now < limite AndAlso (Not IO.Directory.Exists(pasta) OrElse IO.Directory.GetFiles(pasta).Length = antes)
             Threading.Thread.Sleep(500)
         End While
         Assert.True(IO.Directory.GetFiles(pasta).Length > antes, "nenhum PDF em " & pasta)
+        Threading.Thread.Sleep(1000)
+        Dim pdf = IO.Directory.GetFiles(pasta).OrderBy(Function(f) IO.File.GetLastWriteTime(f)).Last()
+        Assert.Equal(3, Text.RegularExpressions.Regex.Matches(IO.File.ReadAllText(pdf), "/Type\s*/Page\b").Count)
     End Sub
 End Class

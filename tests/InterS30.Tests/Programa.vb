@@ -38,8 +38,9 @@ Module Programa
         Editor().pcterro.Visible = False
         Editor().txtalg.Text = algoritmo
         Evento(Editor(), "mnExecutar_Click")
-        Evento(Tela(), "image1_Click")
-        Return Tela()
+        Dim executada = Tela()
+        Evento(executada, "image1_Click")
+        Return executada
     End Function
 
     ''' <summary>Types the text in the run window and, when pedido, Enter.</summary>
