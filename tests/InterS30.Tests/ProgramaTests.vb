@@ -29,7 +29,8 @@ Public Class ProgramaTests
             If alterado Then
                 Xdotool("mousemove --window " & janela & " 300 200 click 1 type x")
             End If
-            Xdotool("mousemove --window " & janela & " 348 14 click 1")
+            ' Mono's menu takes the click only once the pointer has entered the item.
+            Xdotool("mousemove --window " & janela & " 348 14 sleep 0.5 click 1")
             If alterado Then
                 Dim pergunta = Xdotool("search --sync --name ""Salvar arquivo""").Split(CChar(vbLf)).First()
                 Xdotool("key --window " & pergunta & " Tab Return")
