@@ -265,7 +265,7 @@ Partial Public Class FrmTela1
                 ATIV_CASO = False
             Case "VAPARA"
                 For X = 1 To LINHA
-                    If UCase(Trim(M(X))) = EXPR9 & ":" Then Exit For
+                    If UCase(Tira_Comentario(Trim(M(X)))) = EXPR9 & ":" Then Exit For
                 Next
                 If X > LINHA Then A = errado(21, "", i) : Return True
                 i = X
@@ -438,8 +438,8 @@ ERRO_EXECUCAO:
         For X As Integer = 1 To Len(texto)
             Select Case Mid(texto, X, 1)
                 Case Chr(34) : dentro = Not dentro
-                Case "(", "[" : nivel += 1
-                Case ")", "]" : nivel -= 1
+                Case "(", "[" : If Not dentro Then nivel += 1
+                Case ")", "]" : If Not dentro Then nivel -= 1
                 Case ","
                     If Not dentro And nivel = 0 Then
                         lista.Add(Trim(Mid(texto, inicio, X - inicio)))

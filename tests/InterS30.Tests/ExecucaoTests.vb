@@ -6,12 +6,13 @@ Public Class ExecucaoTests
 
     <Fact>
     Sub Soma_escreve_o_texto_e_o_numero_termina_e_fecha_no_ok()
-        Dim tela = Executa(Algoritmo("Declare A, B Numerico", "A = 2", "B = A * 3 + 1", "Escreva 1, 1, ""Soma: "", A + B"))
+        Dim tela = Executa(Algoritmo("Declare A, B Numerico", "A = 2", "B = A * 3 + 1", "Escreva 1, 1, ""Soma: "", A + B",
+                                     "Escreva 2, 1, ""V["", A, ""] ("", B, "")"""))
         Assert.Equal("", Erro())
         Assert.Equal(7D, Variavel("B"))
         Assert.True(Escrito(1, 1))
         Assert.True(Escrito(1, 7))
-        Assert.Equal(8.0F, Campo(tela, "COLUNATUAL"))
+        Assert.Equal(9.0F, Campo(tela, "COLUNATUAL"))
         Assert.True(Terminou())
         Evento(tela, "cmdok_Click")
         Assert.False(tela.Visible)
@@ -97,7 +98,7 @@ Public Class ExecucaoTests
 
     <Fact>
     Sub Vapara_volta_ao_rotulo_ate_o_se_sair()
-        Executa(Algoritmo("Declare I Numerico", "INICIO:", "I = I + 1", "Se I < 3 Entao", "VaPara INICIO", "FimSe"))
+        Executa(Algoritmo("Declare I Numerico", "INICIO: // de novo", "I = I + 1", "Se I < 3 Entao", "VaPara INICIO", "FimSe"))
         While Tela().Timer_vapara.Enabled
             Evento(Tela(), "Timer_vapara_Tick")
         End While
