@@ -361,18 +361,20 @@ erro_Load:
         ' When the text background differs from the screen background, the cell is filled and then
         ' the text is drawn over it. Otherwise, drawing in the background color only fills the
         ' cell. This is how the "_" cursor gets erased.
-        If FUNDO_LETRA_DEFINIDO <> FUNDO_DEFINIDO Then
-            ' The fill covers one 10 px cell per character plus 4 px. "Hello" gives 54 px wide by
-            ' 20 px high.
-            GTela.FillRectangle(New System.Drawing.SolidBrush(fundo), ax + 1, ay, Len(etext) * espaco_letra + 4, 20)
-            GTela.DrawString(etext, New Font(INTERS_Fonte, 12), New System.Drawing.SolidBrush(letra), ax, ay)
-        Else
-            If ecor = FUNDO_LETRA_DEFINIDO Then
-                GTela.FillRectangle(New System.Drawing.SolidBrush(fundo), ax + 1, ay, Len(etext) * espaco_letra + 4, 20)
+        Using pincel_fundo As New System.Drawing.SolidBrush(fundo), pincel As New System.Drawing.SolidBrush(letra), fonte As New Font(INTERS_Fonte, 12)
+            If FUNDO_LETRA_DEFINIDO <> FUNDO_DEFINIDO Then
+                ' The fill covers one 10 px cell per character plus 4 px. "Hello" gives 54 px wide
+                ' by 20 px high.
+                GTela.FillRectangle(pincel_fundo, ax + 1, ay, Len(etext) * espaco_letra + 4, 20)
+                GTela.DrawString(etext, fonte, pincel, ax, ay)
             Else
-                GTela.DrawString(etext, New Font(INTERS_Fonte, 12), New System.Drawing.SolidBrush(letra), ax, ay)
+                If ecor = FUNDO_LETRA_DEFINIDO Then
+                    GTela.FillRectangle(pincel_fundo, ax + 1, ay, Len(etext) * espaco_letra + 4, 20)
+                Else
+                    GTela.DrawString(etext, fonte, pincel, ax, ay)
+                End If
             End If
-        End If
+        End Using
         pctTela.Image = Gbitmap
     End Sub
     Private Sub Graf_Escreva_Tela(ByVal etext As String, ByVal egrafx As Integer, ByVal egrafy As Integer, ByVal ecor As Integer)
@@ -431,7 +433,7 @@ erro_Load:
         ' background color and outlines it. The frame is then drawn on top of it. For columns 2 to
         ' 10, the inner frame spans x 20 to 100 and the outer spans x 16 to 104.
         If COMANDO9 = "MOLDURADUPLA" Then
-            GTela.FillRectangle(New System.Drawing.SolidBrush(fundo), ax1 - 4, ay1 - 4, ax2 - ax1 + 8, ay2 - ay1 + 8) 'Preenchimento com preceburado
+            GTela.FillRectangle(New System.Drawing.SolidBrush(C_fundo(FUNDO_DEFINIDO)), ax1 - 4, ay1 - 4, ax2 - ax1 + 8, ay2 - ay1 + 8) 'Preenchimento com preceburado
             GTela.DrawRectangle(New System.Drawing.Pen(letra), ax1 - 4, ay1 - 4, ax2 - ax1 + 8, ay2 - ay1 + 8) 'Traço da borda com a fonte sem o bordado
         End If
         GTela.FillRectangle(New System.Drawing.SolidBrush(fundo_moldura), ax1, ay1, ax2 - ax1, ay2 - ay1) 'Preenchimento com preceburado
@@ -440,6 +442,9 @@ erro_Load:
         pctTela.Image = Gbitmap
     End Sub
     Private Sub Limpa_Tela()
+        ' The old screen is released before a new one takes its place.
+        If GTela IsNot Nothing Then GTela.Dispose()
+        If Gbitmap IsNot Nothing Then Gbitmap.Dispose()
         Gbitmap = New Bitmap(pctTela.Width, pctTela.Height, Imaging.PixelFormat.Format32bppRgb)
         GTela = Graphics.FromImage(Gbitmap)
         fundo = C_fundo(FUNDO_DEFINIDO)

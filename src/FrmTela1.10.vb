@@ -300,6 +300,9 @@ L0:
                 cor_do_ponto = "ouro"
             Case Color.White.ToArgb()
                 cor_do_ponto = "branco"
+            Case Else
+                ' A colour with no name gives "", not the colour of an earlier call.
+                cor_do_ponto = ""
         End Select
 
         If XINDARRANJO > 0 Then 'ARRANJO

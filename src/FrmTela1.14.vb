@@ -138,7 +138,7 @@ Partial Public Class FrmTela1
             Case 63
                 ERRO = ERRO + "Erro de leitura no arquivo: " + v33
             Case 64
-                ERRO = ERRO + "SUBROTINA não encontrada: "
+                ERRO = ERRO + "SUBROTINA não encontrada: " + v33
             Case 65
                 ERRO = ERRO + "Impossível chamar SUBROTINA dentro de outra."
             Case 66
@@ -176,7 +176,9 @@ Partial Public Class FrmTela1
         executando = False
 
         'MOSTRA VARIAVEL QUE ESTÁ ERRADA
-        p = FrmINTERS.txtalg.Find(Trim(M(I33)), 1, Len(FrmINTERS.txtalg.Text), RichTextBoxFinds.None)
+        ' The search starts at the error's own line, so an earlier line with the same text is not
+        ' the one marked.
+        p = FrmINTERS.txtalg.Find(Trim(M(I33)), Math.Max(FrmINTERS.txtalg.GetFirstCharIndexFromLine(Math.Max(NUMERO_DA_LINHA(I33) - 1, 0)), 1), Len(FrmINTERS.txtalg.Text), RichTextBoxFinds.None)
         If p > 0 Then
             FrmINTERS.txtalg.SelectionStart = p
             FrmINTERS.txtalg.SelectionLength = Len(Trim(M(I33)))
@@ -253,6 +255,15 @@ Partial Public Class FrmTela1
 erro7:
         A = errado(69, "", i)
         Return testelog
+    End Function
+    ''' <summary>InStr(1, texto, busca) for a busca outside double quotes; 0 when there is none.</summary>
+    Function InStr_Fora_Aspas(texto, busca)
+        Dim P As Integer = InStr(1, texto, busca)
+        ' A match with an odd number of quotes before it lies inside a quoted text.
+        Do While P > 0 AndAlso UBound(Split(Strings.Left(texto, P), Chr(34))) Mod 2 = 1
+            P = InStr(P + 1, texto, busca)
+        Loop
+        Return P
     End Function
     Function tira_espaco(A99)
         On Error GoTo erro7

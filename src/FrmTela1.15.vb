@@ -47,6 +47,10 @@ Partial Public Class FrmTela1
                     End If
                 Else
                     XINDARRANJO = Xdec(EXPRARRANJO)
+                    If XINDARRANJO < 1 Then
+                        A = (errado(74, "", i))
+                        Exit Function
+                    End If
                 End If
             End If
             ' Only the name before "[" is kept. Here the name is compared as given, while the

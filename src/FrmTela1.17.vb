@@ -90,8 +90,8 @@ Partial Public Class FrmTela1
             'testa se existe algo depois do comando
             pontox9 = Val(EXPR9)
             ' Val stops at the first non-numeric character, so "2X" gives 2. A fractional value
-            ' such as 2.5 passes this range check but matches no Case, so nothing is stored.
-            If pontox9 < 1 Or pontox9 > 3 Then
+            ' such as 2.5 is no channel either.
+            If pontox9 < 1 Or pontox9 > 3 Or pontox9 <> Int(pontox9) Then
                 'se nao for um numero entre 1 e 3 da erro
                 A = errado(77, "", i)
                 'sai da funcao
@@ -102,11 +102,11 @@ Partial Public Class FrmTela1
 
                 Case 1
                     ' Channels 1 to 3 are read from BufferIn bytes 2 to 4.
-                    VALOR_NUM(IND9) = BufferIn(2)
+                    If ARRANJO9 > 0 Then VALOR_ARRANJO_NUM(IND9, ARRANJO9) = BufferIn(2) Else VALOR_NUM(IND9) = BufferIn(2)
                 Case 2
-                    VALOR_NUM(IND9) = BufferIn(3)
+                    If ARRANJO9 > 0 Then VALOR_ARRANJO_NUM(IND9, ARRANJO9) = BufferIn(3) Else VALOR_NUM(IND9) = BufferIn(3)
                 Case 3
-                    VALOR_NUM(IND9) = BufferIn(4)
+                    If ARRANJO9 > 0 Then VALOR_ARRANJO_NUM(IND9, ARRANJO9) = BufferIn(4) Else VALOR_NUM(IND9) = BufferIn(4)
             End Select
             Exit Function
         End If
@@ -125,7 +125,7 @@ Partial Public Class FrmTela1
             End If
             'testa se existe algo depois do comando
             pontox9 = Val(EXPR9)
-            If pontox9 < 1 Or pontox9 > 4 Then
+            If pontox9 < 1 Or pontox9 > 4 Or pontox9 <> Int(pontox9) Then
                 'se nao for um numero entre 1 e 4 da erro
                 A = errado(78, "", i)
                 'sai da funcao
@@ -133,13 +133,13 @@ Partial Public Class FrmTela1
             End If
             Select Case pontox9
                 Case 1
-                    VALOR_NUM(IND9) = EntDig1
+                    If ARRANJO9 > 0 Then VALOR_ARRANJO_NUM(IND9, ARRANJO9) = EntDig1 Else VALOR_NUM(IND9) = EntDig1
                 Case 2
-                    VALOR_NUM(IND9) = EntDig2
+                    If ARRANJO9 > 0 Then VALOR_ARRANJO_NUM(IND9, ARRANJO9) = EntDig2 Else VALOR_NUM(IND9) = EntDig2
                 Case 3
-                    VALOR_NUM(IND9) = EntDig3
+                    If ARRANJO9 > 0 Then VALOR_ARRANJO_NUM(IND9, ARRANJO9) = EntDig3 Else VALOR_NUM(IND9) = EntDig3
                 Case 4
-                    VALOR_NUM(IND9) = EntDig4
+                    If ARRANJO9 > 0 Then VALOR_ARRANJO_NUM(IND9, ARRANJO9) = EntDig4 Else VALOR_NUM(IND9) = EntDig4
             End Select
             Exit Function
         End If
@@ -149,7 +149,7 @@ Partial Public Class FrmTela1
                 A = errado(27, "", i)
                 Exit Function
             End If
-            VALOR_NUM(IND9) = CInt(USBConect)
+            If ARRANJO9 > 0 Then VALOR_ARRANJO_NUM(IND9, ARRANJO9) = CInt(USBConect) Else VALOR_NUM(IND9) = CInt(USBConect)
             Exit Function
         End If
 
@@ -160,7 +160,7 @@ Partial Public Class FrmTela1
                 A = errado(27, "", i)
                 Exit Function
             End If
-            VALOR_NUM(IND9) = Xclicado
+            If ARRANJO9 > 0 Then VALOR_ARRANJO_NUM(IND9, ARRANJO9) = Xclicado Else VALOR_NUM(IND9) = Xclicado
             Exit Function
         End If
 
@@ -169,7 +169,7 @@ Partial Public Class FrmTela1
                 A = errado(27, "", i)
                 Exit Function
             End If
-            VALOR_NUM(IND9) = Yclicado
+            If ARRANJO9 > 0 Then VALOR_ARRANJO_NUM(IND9, ARRANJO9) = Yclicado Else VALOR_NUM(IND9) = Yclicado
             Exit Function
         End If
 
@@ -178,7 +178,7 @@ Partial Public Class FrmTela1
                 A = errado(60, "", i)
                 Exit Function
             End If
-            VALOR_CHAR(IND9) = Corclicada
+            If ARRANJO9 > 0 Then VALOR_ARRANJO_CHAR(IND9, ARRANJO9) = Corclicada Else VALOR_CHAR(IND9) = Corclicada
             Exit Function
         End If
 
@@ -241,12 +241,12 @@ Partial Public Class FrmTela1
         End If
 
         'testa se existe o + na expressão
-        'OU - ,*,%,^,(,MOD,DIV
-        If InStr(1, EXPR9, "+") > 0 Or InStr(1, EXPR9, "-") > 0 _
-        Or InStr(1, EXPR9, "*") > 0 Or InStr(1, EXPR9, "/") > 0 _
-        Or InStr(1, EXPR9, "%") > 0 Or InStr(1, EXPR9, "^") > 0 _
-        Or InStr(1, EXPR9, "(") > 0 Or InStr(1, EXPR9, " MOD ") > 0 _
-        Or InStr(1, EXPR9, " DIV ") > 0 Then
+        'OU - ,*,%,^,(,MOD,DIV (fora de aspas: "a-b" é um texto)
+        If InStr_Fora_Aspas(EXPR9, "+") > 0 Or InStr_Fora_Aspas(EXPR9, "-") > 0 _
+        Or InStr_Fora_Aspas(EXPR9, "*") > 0 Or InStr_Fora_Aspas(EXPR9, "/") > 0 _
+        Or InStr_Fora_Aspas(EXPR9, "%") > 0 Or InStr_Fora_Aspas(EXPR9, "^") > 0 _
+        Or InStr_Fora_Aspas(EXPR9, "(") > 0 Or InStr_Fora_Aspas(EXPR9, " MOD ") > 0 _
+        Or InStr_Fora_Aspas(EXPR9, " DIV ") > 0 Then
             'se nao tem erro!
             If TIPO9 <> 1 Then
                 A = errado(27, "", i)

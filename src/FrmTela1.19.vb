@@ -283,7 +283,7 @@ Partial Public Class FrmTela1
                 For X = 1 To LINHA
                     If FuCase(Trim(M(X))) = "SUBROTINA " & EXPR9 Then Exit For
                 Next
-                If X > LINHA Then A = errado(64, "", i) : Return True
+                If X > LINHA Then A = errado(64, EXPR9, i) : Return True
                 CHAMADA_SUB = i
                 ATIV_SUB = True
                 i = X

@@ -23,8 +23,8 @@ Partial Public Class FrmTela1
         op_logico = 0
         ' Only one logical operator is supported, and " E " is searched first, so a line
         ' containing both splits at the first " E ". The spaces on both sides stop names that
-        ' contain an E from matching.
-        P9 = InStr(1, EXPR99, " E ")
+        ' contain an E from matching, and an " E " inside quotes is text, not the operator.
+        P9 = InStr_Fora_Aspas(EXPR99, " E ")
         If P9 <> 0 Then
             op_logico = 1
             EXPR9 = Strings.Left(EXPR99, P9 - 1)
@@ -35,7 +35,7 @@ Partial Public Class FrmTela1
             EXPR9 = tira_espaco(EXPR9)
             EXPR9A = tira_espaco(EXPR9A)
         Else
-            P9 = InStr(1, EXPR99, " OU ")
+            P9 = InStr_Fora_Aspas(EXPR99, " OU ")
             If P9 <> 0 Then
                 op_logico = 2
                 EXPR9 = Strings.Left(EXPR99, P9 - 1)
@@ -99,7 +99,7 @@ Partial Public Class FrmTela1
                 ' anything else is numeric or takes the variable's type. The right term must match
                 ' or error 18 is raised.
                 If Strings.Left(TERMO1, 1) = Chr(34) Then
-                    If Strings.Right(TERMO1, 1) <> Chr(34) Then
+                    If Strings.Right(TERMO1, 1) <> Chr(34) Or Len(TERMO1) < 2 Then
                         A = errado(17, "", i)
                         Exit Function
                     Else
@@ -116,6 +116,8 @@ Partial Public Class FrmTela1
                         If yCalc = False Then Exit Function
                         TIPOSE = 1
                     Else
+                        ' An empty left term ("SE = 5 ENTAO") is a missing operand.
+                        If TERMO1 = "" Then A = errado(16, "", i) : Exit Function
                         ' A leading ASCII digit (codes 48 to 57) marks a numeric literal.
                         If Asc(Strings.Left(TERMO1, 1)) > 47 And Asc(Strings.Left(TERMO1, 1)) < 58 Then
                             TIPOSE = 1
@@ -155,7 +157,7 @@ Partial Public Class FrmTela1
                 ' Uses the same classification as the left term, but every branch checks TIPOSE
                 ' first, so a text value is never compared with a number.
                 If Strings.Left(TERMO2, 1) = Chr(34) Then
-                    If Strings.Right(TERMO2, 1) <> Chr(34) Then
+                    If Strings.Right(TERMO2, 1) <> Chr(34) Or Len(TERMO2) < 2 Then
                         A = errado(17, "", i)
                         Exit Function
                     Else
@@ -234,7 +236,7 @@ Partial Public Class FrmTela1
                         Else
                             TERMOA = EXPR99
                             If Strings.Left(TERMO, 1) = Chr(34) Then
-                                If Strings.Right(TERMO, 1) <> Chr(34) Then
+                                If Strings.Right(TERMO, 1) <> Chr(34) Or Len(TERMO) < 2 Then
                                     A = errado(17, "", i)
                                     Exit Function
                                 Else
@@ -248,6 +250,7 @@ Partial Public Class FrmTela1
                                     If yCalc = False Then Exit Function
                                     TIPOSEA = 1
                                 Else
+                                    If TERMO = "" Then A = errado(16, "", i) : Exit Function
                                     If Asc(Strings.Left(TERMO, 1)) > 47 And Asc(Strings.Left(TERMO, 1)) < 58 Then
                                         TIPOSEA = 1
                                         NUM_SE1A = Xdec(TERMO)
@@ -281,7 +284,7 @@ Partial Public Class FrmTela1
                         End If
                     End If
                     If Strings.Left(TERMOA, 1) = Chr(34) Then
-                        If Strings.Right(TERMOA, 1) <> Chr(34) Then
+                        If Strings.Right(TERMOA, 1) <> Chr(34) Or Len(TERMOA) < 2 Then
                             A = errado(17, "", i)
                             Exit Function
                         Else

@@ -199,11 +199,11 @@ Partial Public Class FrmTela1
                 If Asc(Strings.Left(EXPR99, 1)) > 64 Then        '' VARIAVEL
                     VARIA9 = EXPR99
                     A = localiza_variavel(VARIA9)
-                    If yCalc = False Then Exit Function
+                    If yCalc = False Then ARD_FUNCOES = False : Exit Function
                     pontox9 = yVal
                 Else
                     pontox9 = Xdec(EXPR99)
-                    If yCalc = False Then Exit Function
+                    If yCalc = False Then ARD_FUNCOES = False : Exit Function
                 End If
             End If
             ' The value is a bit mask, with bit 0 for output 0 up to bit 7 for output 7. Every

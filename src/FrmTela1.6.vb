@@ -28,6 +28,8 @@ Partial Public Class FrmTela1
                 Xescala = 1
                 Yescala = 1
                 tescala = "1"
+                resp = True
+                Return resp
             Else
                 XYescala = Xdec(EXPR99)
                 ' On failure XYescala already holds Xdec's result, but Xescala, Yescala and
@@ -144,7 +146,9 @@ Partial Public Class FrmTela1
             graf_cor = C_moldura(corgraf)
             ' The point is a square of side TamanhoPonto with its top-left corner at the mapped
             ' position, not centred on it.
-            GTela.DrawRectangle(New Pen(graf_cor, TamanhoPonto), X_aux, Y_aux, TamanhoPonto, TamanhoPonto)
+            Using caneta As New Pen(graf_cor, TamanhoPonto)
+                GTela.DrawRectangle(caneta, X_aux, Y_aux, TamanhoPonto, TamanhoPonto)
+            End Using
             ' Reassigning Image makes the PictureBox show the updated bitmap.
             pctTela.Image = Gbitmap
             resp = True
@@ -271,12 +275,15 @@ Partial Public Class FrmTela1
                     cor_preenchimento = Cores(EXPR99)
                     graf_preenchimento = New SolidBrush(C_moldura(cor_preenchimento))
                     GTela.FillEllipse(graf_preenchimento, X_aux - Xraio9, Y_aux - Yraio9, Xraio9 * 2, Yraio9 * 2)
+                    graf_preenchimento.Dispose()
                     pctTela.Image = Gbitmap
                     resp = True
                 End If
             Else
                 graf_cor = C_moldura(corgraf)
-                GTela.DrawEllipse(New Pen(graf_cor, TamanhoPonto), X_aux - Xraio9, Y_aux - Yraio9, Xraio9 * 2, Yraio9 * 2)
+                Using caneta As New Pen(graf_cor, TamanhoPonto)
+                    GTela.DrawEllipse(caneta, X_aux - Xraio9, Y_aux - Yraio9, Xraio9 * 2, Yraio9 * 2)
+                End Using
                 pctTela.Image = Gbitmap
                 resp = True
             End If
@@ -420,7 +427,9 @@ Partial Public Class FrmTela1
 
             graf_cor = C_moldura(corgraf)
             ' The line width follows TAMANHOPONTO.
-            GTela.DrawLine(New Pen(graf_cor, TamanhoPonto), X_aux, Y_aux, X_aux1, Y_aux1)
+            Using caneta As New Pen(graf_cor, TamanhoPonto)
+                GTela.DrawLine(caneta, X_aux, Y_aux, X_aux1, Y_aux1)
+            End Using
             pctTela.Image = Gbitmap
             resp = True
             Return resp
@@ -450,10 +459,9 @@ Partial Public Class FrmTela1
                 A = errado(25, "", i)
                 Return resp
             End If
-            ' With no fourth comma, any capital A, E or O anywhere in the expression is read as a
-            ' colour name whose separating comma is missing, and error 52 is raised. A variable
-            ' name containing one of those letters triggers it too.
-            If Virg4 = 0 And (InStr(1, EXPR9, "A") <> 0 Or InStr(1, EXPR9, "E") <> 0 Or InStr(1, EXPR9, "O") <> 0) Then
+            ' With no fourth comma, a second word in the last field is read as a colour name whose
+            ' separating comma is missing, and error 52 is raised. A variable name is one word.
+            If Virg4 = 0 And InStr(1, Trim(Mid(EXPR9, Virg3 + 1)), " ") <> 0 Then
                 A = errado(52, "", i)
                 Return resp
             End If
@@ -572,12 +580,15 @@ Partial Public Class FrmTela1
                     cor_preenchimento = Cores(EXPR99)
                     graf_preenchimento = New SolidBrush(C_moldura(cor_preenchimento))
                     GTela.FillEllipse(graf_preenchimento, X_aux - Xraio9, Y_aux - Yraio9, Xraio9 * 2, Yraio9 * 2)
+                    graf_preenchimento.Dispose()
                     pctTela.Image = Gbitmap
                     resp = True
                 End If
             Else
                 graf_cor = C_moldura(corgraf)
-                GTela.DrawEllipse(New Pen(graf_cor, TamanhoPonto), X_aux - Xraio9, Y_aux - Yraio9, Xraio9 * 2, Yraio9 * 2)
+                Using caneta As New Pen(graf_cor, TamanhoPonto)
+                    GTela.DrawEllipse(caneta, X_aux - Xraio9, Y_aux - Yraio9, Xraio9 * 2, Yraio9 * 2)
+                End Using
                 pctTela.Image = Gbitmap
                 resp = True
             End If
@@ -602,9 +613,9 @@ Partial Public Class FrmTela1
             Virg2 = InStr(Virg1 + 1, EXPR9, ",")
             Virg3 = InStr(Virg2 + 1, EXPR9, ",")
             Virg4 = InStr(Virg3 + 1, EXPR9, ",")
-            ' This check comes before the comma count, unlike in ELIPSE. An expression with too
-            ' few commas that contains A, E or O therefore reports error 52 rather than 25.
-            If Virg4 = 0 And (InStr(1, EXPR9, "A") <> 0 Or InStr(1, EXPR9, "E") <> 0 Or InStr(1, EXPR9, "O") <> 0) Then
+            ' This check comes before the comma count, unlike in ELIPSE: with no fourth comma, a
+            ' second word in the last field is a colour name whose separating comma is missing.
+            If Virg4 = 0 And Virg3 <> 0 And InStr(1, Trim(Mid(EXPR9, Virg3 + 1)), " ") <> 0 Then
                 A = errado(52, "", i)
                 Return resp
             End If
@@ -720,12 +731,13 @@ Partial Public Class FrmTela1
             X_aux1 = XCENTRO + (pontox9 * ((XMAX - XCENTRO) / Xescala))
             Y_aux1 = YCENTRO - (pontoy9 * ((YMAX - YCENTRO) / Yescala))
 
-            ' The second corner becomes a width and height measured from the first corner, which
-            ' stays the drawing origin. The shape covers both given corners only when the first
-            ' one is the upper-left. Example: (0,0) and (2,-1) map to 400,300 and 480,340, giving
-            ' width 80 and height 40.
-            X_aux1 = Abs(Abs(X_aux) - Abs(X_aux1))
-            Y_aux1 = Abs(Abs(Y_aux) - Abs(Y_aux1))
+            ' The corner nearer the screen's top left becomes the drawing origin and the other a
+            ' width and height, so the shape covers both given corners in any order. Example:
+            ' (0,0) and (2,-1) map to 400,300 and 480,340, giving width 80 and height 40.
+            X_aux1 = X_aux1 - X_aux
+            Y_aux1 = Y_aux1 - Y_aux
+            If X_aux1 < 0 Then X_aux = X_aux + X_aux1 : X_aux1 = -X_aux1
+            If Y_aux1 < 0 Then Y_aux = Y_aux + Y_aux1 : Y_aux1 = -Y_aux1
 
             If Virg4 > 0 Then
                 EXPR99 = Trim(Mid(EXPR9, Virg4 + 1, Len(EXPR9) - Virg4))
@@ -733,6 +745,7 @@ Partial Public Class FrmTela1
                     cor_preenchimento = Cores(EXPR99)
                     graf_preenchimento = New SolidBrush(C_moldura(cor_preenchimento))
                     GTela.FillRectangle(graf_preenchimento, X_aux, Y_aux, X_aux1, Y_aux1)
+                    graf_preenchimento.Dispose()
                     pctTela.Image = Gbitmap
                     resp = True
                 End If
@@ -740,7 +753,9 @@ Partial Public Class FrmTela1
                 graf_cor = C_moldura(corgraf)
                 ' The outline uses the pen width from TAMANHOPONTO. The filled branch above draws
                 ' no outline.
-                GTela.DrawRectangle(New Pen(graf_cor, TamanhoPonto), X_aux, Y_aux, X_aux1, Y_aux1)
+                Using caneta As New Pen(graf_cor, TamanhoPonto)
+                    GTela.DrawRectangle(caneta, X_aux, Y_aux, X_aux1, Y_aux1)
+                End Using
 
                 pctTela.Image = Gbitmap
                 resp = True

@@ -195,10 +195,10 @@ L0:
 
         FLAG = 1
 
-        ' The expression is split at every "&" into PAR9 slots.
+        ' The expression is split at every "&" outside quotes into PAR9 slots.
         Do While FLAG
 
-            P9 = InStr(1, EXPR99, "&")
+            P9 = InStr_Fora_Aspas(EXPR99, "&")
 
             If P9 = 0 Then
                 FLAG = 0

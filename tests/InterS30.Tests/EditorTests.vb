@@ -123,7 +123,7 @@ Public Class EditorTests
 
     <Fact>
     Sub Mouse_na_tela_de_execucao()
-        Executa("Rotina" & vbLf & "Pausa" & vbLf & "FimRotina")
+        Executa("Rotina" & vbLf & "Declare Arranjo V[2] Numerico" & vbLf & "Pausa" & vbLf & "V[2] = Yclick" & vbLf & "FimRotina")
         Dim tela = Programa.Tela()
         Chama(tela, "PCTtela_MouseMove", tela, New MouseEventArgs(MouseButtons.None, 0, CInt(tela.pctTela.Width / 2), CInt(tela.pctTela.Height / 2), 0))
         Assert.Equal("Escala da grade: 1:1   |   Coordenada: (0 , 0)", tela.lblcoordenada.Text)
@@ -131,6 +131,9 @@ Public Class EditorTests
         Assert.StartsWith("Ponto clicado: 0 , ", tela.lblclicado.Text)
         Assert.EndsWith("| Cor: branco", tela.lblclicado.Text)
         Assert.Equal(0, Xclicado)
+        Digita("x", False)
+        Assert.True(Yclicado > 0)
+        Assert.Equal(Yclicado, CType(Campo(tela, "VALOR_ARRANJO_NUM"), Object(,))(1, 2))
         Chama(tela, "pctTela_MouseDown", tela, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
         Assert.True(tela.chkgrade.Checked)
         Assert.True(tela.pctgrade.Visible)

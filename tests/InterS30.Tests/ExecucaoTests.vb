@@ -151,6 +151,36 @@ Public Class ExecucaoTests
     End Sub
 
     <Fact>
+    Sub Retangulo_do_canto_de_baixo_e_figuras_com_variaveis()
+        Executa(Algoritmo("Declare LADO, RAIO Numerico", "Declare C Caractere", "LADO = 8", "RAIO = 1", "CorFundo Branco", "Limpa",
+                          "Retangulo -2, -1, 2, 1, Azul", "Retangulo 5, 0, LADO, 1", "Elipse -6, 0, RAIO, 1", "C = Cor_XY 0, 0"))
+        Assert.Equal("", Erro())
+        Assert.Equal("azul", Variavel("C"))
+    End Sub
+
+    <Fact>
+    Sub Cor_xy_de_um_ponto_sem_cor_nomeada_e_vazia()
+        Executa(Algoritmo("Declare R Numerico", "Declare C, D Caractere", "CorFundo Branco", "Limpa", "Receba R",
+                          "Circulo 0, 0, R, Vermelho", "C = Cor_XY 0, 0", "D = Cor_XY 2, 0"))
+        ' A radius whose smoothed edge crosses the middle of the pixel at x = 2: that pixel has a
+        ' colour with no name.
+        Dim centro As Single = Campo(Tela(), "XCENTRO")
+        Dim unidade As Single = (Campo(Tela(), "XMAX") - centro) / Campo(Tela(), "Xescala")
+        Dim pixel As Integer = centro + 2 * unidade
+        Digita(Trim(Str((pixel + 0.5 - centro) / unidade)))
+        Assert.Equal("", Erro())
+        Assert.Equal("vermelho", Variavel("C"))
+        Assert.Equal("", Variavel("D"))
+    End Sub
+
+    <Fact>
+    Sub Texto_entre_aspas_com_sinais_e_atribuido()
+        Executa(Algoritmo("Declare T Caractere", "T = ""a-b (c)"""))
+        Assert.Equal("", Erro())
+        Assert.Equal("a-b (c)", Variavel("T"))
+    End Sub
+
+    <Fact>
     Sub Mostra_placa_e_liga_saida_acendem_o_led()
         Executa(Algoritmo("Mostra_Placa", "Liga_Saida 3", "Liga_Saida 5", "Desliga_Saida 5"))
         Assert.True(Inter_S_3_0.My.MyProject.Forms.FrmPlaca.Visible)
@@ -163,6 +193,8 @@ Public Class ExecucaoTests
     <Theory>
     <InlineData("Declare A Numerico|Escreva 1, 1, A|B = 1", 4, 32)>
     <InlineData("Declare A Numerico|Facalgo", 3, 26)>
+    <InlineData("Se = 5 Entao|FimSe", 2, 16)>
+    <InlineData("Declare A Numerico|Se A = 1 E = 2 Entao|FimSe", 3, 16)>
     <InlineData("Declare", 2, 5)>
     <InlineData("Declare A Inteiro", 2, 6)>
     <InlineData("Declare Numerico", 2, 7)>
@@ -217,6 +249,7 @@ Public Class ExecucaoTests
             Case 7 : Return "Nome de variável não definido."
             Case 8 : Return "Variável não permitida ou já existente"
             Case 9 : Return "Excesso de vírgulas na declaração."
+            Case 16 : Return "Falta operando."
             Case 21 : Return "Rótulo não encontrado"
             Case 22 : Return "Cor inválida"
             Case 23 : Return "Falta indicação de linha e coluna."
