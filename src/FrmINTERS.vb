@@ -65,14 +65,17 @@ Public Class FrmINTERS
         If Not salvou Then
             If MsgBox("Este arquivo foi alterado!" & vbCrLf & "Deseja salvá-lo?", MsgBoxStyle.YesNo, "Salvar arquivo") = vbYes Then
                 Call mnSalvar_Click(sender, e)
+                ' Back here only when the save was cancelled: the program goes on.
+                sair = False
+                Exit Sub
             End If
         End If
         End
     End Sub
 
     Private Sub mnAbrir_Click(sender As Object, e As EventArgs) Handles mnAbrir.Click
-        ' From here on a failing statement is skipped and the next one runs. No error reaches the
-        ' user.
+        ' From here on a failing statement is skipped and the next one runs. Only a file that
+        ' can't be read is reported.
         On Error Resume Next
         Dim ofd As System.Windows.Forms.DialogResult
         If Not salvou And Not abrir Then
@@ -114,6 +117,11 @@ Public Class FrmINTERS
             ' Encoding.Default is the system ANSI code page, the same one mnSalvar_Click writes
             ' with. Accented keywords such as "Então" therefore read back unchanged.
             fileReader = My.Computer.FileSystem.ReadAllText(OpenFileDialog1.FileName, System.Text.Encoding.Default)
+            If Err.Number <> 0 Then
+                MsgBox(Err.Description, MsgBoxStyle.Critical, "Abrir arquivo")
+                txtalg.Visible = True
+                Exit Sub
+            End If
             txtalg.Text = fileReader
             txtalg.SelectAll()
             txtalg.SelectionFont = New Font(nomefonte, TamanhoFonte)
@@ -202,7 +210,7 @@ Public Class FrmINTERS
         If Not ok Then nomefonte = fonteauxiliar
         ' The warning appears whenever the chosen name does not begin with "Courier", so it also
         ' appears when Consolas was found.
-        If UCase(Trim(nomefonte.Substring(0, 7))) <> "COURIER" Then
+        If UCase(Trim(Strings.Left(nomefonte, 7))) <> "COURIER" Then
             mmm = "Para que o Inter-S funcione adequadamente" & vbCrLf
             mmm &= "instale a fonte 'Consolas' em seu sistema." & vbCrLf
             mmm &= "Como esta fonte não foi encontrada, o Inter-S" & vbCrLf
@@ -371,6 +379,8 @@ Public Class FrmINTERS
             Call desabilita()
             If MsgBox("Este arquivo foi alterado!" & vbCrLf & "Deseja salvá-lo?", MsgBoxStyle.YesNo, "Salvar arquivo") = vbYes Then
                 Call mnSalvar_Click(sender, e)
+                ' A cancelled save keeps the text.
+                If Not salvou Then Call habilita() : Exit Sub
             End If
             Call habilita()
         End If
@@ -418,10 +428,10 @@ Public Class FrmINTERS
         Me.pcterro.Visible = False
     End Sub
     Private Sub mnFonte_Click(sender As Object, e As EventArgs) Handles mnFonte.Click
-        ' The dialog starts from txtfonte's font, not the editor's current one. Its result is not
-        ' checked, so after Cancel that starting font is applied.
+        ' The dialog starts from txtfonte's font, not the editor's current one. Cancel changes
+        ' nothing.
         Me.FontDialog1.Font = Me.txtfonte.Font
-        Me.FontDialog1.ShowDialog()
+        If Me.FontDialog1.ShowDialog() = DialogResult.Cancel Then Exit Sub
         nomefonte = Me.FontDialog1.Font.Name
         ' CInt rounds to the nearest integer, with halves going to even, e.g. 14.25 pt becomes 14
         ' and 10.5 becomes 10.
@@ -511,7 +521,8 @@ Public Class FrmINTERS
         If Len(Trim(txtsub.Text)) > 0 Then
             ' Replaces whatever is selected, which is the last match from btnlocaprox_Click.
             txtalg.SelectedText = txtsub.Text
-            XPOSICUR = txtalg.SelectionStart + Len(txtsub.Text) + 1
+            ' The caret already stands after the inserted text.
+            XPOSICUR = txtalg.SelectionStart
             txtalg.SelectionStart = XPOSICUR
             txtalg.Enabled = False
             txtalg.SelectionStart = XPOSICUR
@@ -940,7 +951,7 @@ Public Class FrmINTERS
         ' with XMARG spaces. Closing words print one level left; opening words print and then
         ' indent. With margin 3: "Se a Entao" at 0, its body at 3, "Senao" at 0, its body at 3,
         ' "FimSe" at 0.
-        While XPOSI > INICIO
+        While XPOSI >= INICIO And Mid(txtaux.Text, INICIO) <> vbLf
             P_Linha = InStr(INICIO, txtaux.Text, vbLf, vbTextCompare)
             ' Covers a last line without a trailing line feed. It still gets one appended, so a
             ' non-empty result always ends in vbLf.
@@ -1276,11 +1287,13 @@ Public Class FrmINTERS
     End Sub
 
     ''' <summary>
-    ''' Closing the window goes through the same save prompt as Sair, then ends the process.
+    ''' Closing the window goes through the same save prompt as Sair, then ends the process; a
+    ''' cancelled save keeps the window open.
     ''' </summary>
-    Private Sub FrmINTERS_Closed(sender As Object, e As EventArgs) Handles MyBase.Closed
+    Private Sub FrmINTERS_Closed(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         Call mnFim_Click(sender, e)
-        End
+        ' Back here only when the save was cancelled: the window stays open.
+        e.Cancel = True
     End Sub
 
     Private Sub FrmINTERS_Enter(sender As Object, e As EventArgs) Handles MyBase.Enter

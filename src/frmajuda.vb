@@ -37,11 +37,9 @@ Public Class frmajuda
     ''' the key changed. The notes here apply to all of them.
     ''' </summary>
     Private Sub NovoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NovoToolStripMenuItem.Click
-        ' The search starts at index 1, not 0, so a match at the very first character is never
-        ' found. Find returns -1 when the text is absent. The manual must therefore contain this
-        ' title after its first character, because SelectionStart does not accept a negative
-        ' value.
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        ' Find returns -1 when the title is absent; SelectionStart does not accept a negative
+        ' value, so the caret then goes to the top.
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         ' Moving the caret to the title first means a topic that is missing leaves the view at the
         ' title, not wherever the reader had scrolled.
         rtbinstr.SelectionStart = p
@@ -75,7 +73,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub AbrirToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AbrirToolStripMenuItem.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         busca = "Arquivo/Abrir"
@@ -87,7 +85,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub SalvarToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SalvarToolStripMenuItem.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         busca = "Arquivo/Salvar"
@@ -99,7 +97,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub ImprimirToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImprimirToolStripMenuItem.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         busca = "Arquivo/Imprimir"
@@ -111,7 +109,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub IndentarOAlgoritmoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IndentarOAlgoritmoToolStripMenuItem.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         busca = "Editar/Indentar"
@@ -123,7 +121,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub AlterarORecuoParaIndentaçãoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlterarORecuoParaIndentaçãoToolStripMenuItem.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         busca = "Editar/Alterar"
@@ -135,7 +133,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub ExecutarToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExecutarToolStripMenuItem1.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         busca = "Executar/Executar"
@@ -147,7 +145,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub TabelaDeCoresToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabelaDeCoresToolStripMenuItem.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         busca = "Diversos/Tabela"
@@ -159,7 +157,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub PlataformaInterSExperimentalToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlataformaInterSExperimentalToolStripMenuItem.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         busca = "Diversos/Plataforma"
@@ -171,7 +169,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub mAtrase_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mAtrase.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         ' The number prefix must match the manual's own numbering. If the manual is renumbered,
@@ -185,7 +183,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub mCaso_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mCaso.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         busca = "2. Caso"
@@ -197,7 +195,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub mChame_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mChame.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         busca = "3. Chame"
@@ -209,7 +207,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub mCorfundo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mCorfundo.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         ' This key is numbered 5 while CoresTexto uses 4. The keys follow the numbering in the
@@ -223,7 +221,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub mCortexto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mCortexto.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         busca = "6. Cortexto"
@@ -235,7 +233,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub mDeclare_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mDeclare.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         busca = "7. Declare"
@@ -247,7 +245,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub mDeclareArranjo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mDeclareArranjo.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         busca = "8. Declare Arranjo"
@@ -259,7 +257,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub mEnquanto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mEnquanto.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         busca = "9. Enquanto"
@@ -271,7 +269,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub mEscreva_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mEscreva.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         busca = "10. Escreva"
@@ -283,7 +281,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub mEscreva1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mEscreva1.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         busca = "11. ...Escreva"
@@ -295,7 +293,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub mFtecla_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mFtecla.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         busca = "12. Ftecla"
@@ -307,7 +305,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub mInterrompa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mInterrompa.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         busca = "13. Interrompa"
@@ -319,7 +317,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub mLimpa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mLimpa.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         busca = "14. Limpa"
@@ -331,7 +329,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub mMoldura_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mMoldura.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         busca = "15. Moldura"
@@ -343,7 +341,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub mMolduraDupla_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mMolduraDupla.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         busca = "16. MolduraDupla"
@@ -355,7 +353,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub mPara_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mPara.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         busca = "17. Para"
@@ -367,7 +365,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub mPausa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mPausa.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         busca = "18. Pausa"
@@ -379,7 +377,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub mPosicione_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mPosicione.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         busca = "19. Posicione"
@@ -391,7 +389,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub mProcesse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mProcesse.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         busca = "20. Processe"
@@ -403,7 +401,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub mReceba_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mReceba.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         busca = "21. Receba"
@@ -415,7 +413,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub mRepita_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mRepita.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         busca = "22. Repita"
@@ -427,7 +425,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub mRotina_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mRotina.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         busca = "23. Rotina"
@@ -439,7 +437,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub mSeSenaoFimse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mSeSenaoFimse.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         ' This key is only a prefix, "24. Se". It relies on the number to tell apart the two Se
@@ -453,7 +451,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub mSeFimse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mSeFimse.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         ' This key has the same words as the Se...Senao key and differs only in its number.
@@ -468,7 +466,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub mSom_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mSom.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         busca = "26. Som"
@@ -480,7 +478,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub mSubRotina_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mSubRotina.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         ' This short prefix matches the first "27. Sub" anywhere in the manual, whatever follows
@@ -494,7 +492,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub mVapara_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mVapara.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         ' This short prefix matches the first "28. Va" anywhere in the manual, whatever follows
@@ -508,7 +506,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub mComentario_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mComentario.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         ' The key includes the comment marker itself, so the heading must keep "//" right after
@@ -522,7 +520,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub MatemáticasToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MatemáticasToolStripMenuItem.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         ' This is a prefix of the heading. "1. Funções Mate" also matches any longer heading that
@@ -536,7 +534,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub DiversasToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DiversasToolStripMenuItem.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         busca = "2. Funções Diversas"
@@ -548,7 +546,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub ComandosGráficosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComandosGráficosToolStripMenuItem.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         ' This key has letters separated by single spaces and three spaces between the two words.
@@ -562,7 +560,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub LógicosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LógicosToolStripMenuItem.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         busca = "1. Operadores lógicos"
@@ -574,7 +572,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub MatemáticosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MatemáticosToolStripMenuItem.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         busca = "2. Operadores matemáticos"
@@ -586,7 +584,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub RelacionaisToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RelacionaisToolStripMenuItem.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         busca = "3. Operadores relacionais"
@@ -598,7 +596,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub CaractereToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CaractereToolStripMenuItem.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         busca = "4. Operador de caractere"
@@ -610,7 +608,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub ToolStripMenuItem14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem14.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         ' Spaced-letter key. Every space must match the heading in the manual.
@@ -623,7 +621,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub DescriçãoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DescriçãoToolStripMenuItem.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         ' Spaced-letter key, shared by the platform description. Only the first "P L A T A F O R M
@@ -637,7 +635,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub EstadoUSBToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EstadoUSBToolStripMenuItem.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         ' The PIE commands and the serial commands both start their numbering at 1. The text after
@@ -651,7 +649,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub MostraPlacaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MostraPlacaToolStripMenuItem.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         busca = "2. Mostra_Placa"
@@ -663,7 +661,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub LigaSaídaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LigaSaídaToolStripMenuItem.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         busca = "5. Liga_Saída"
@@ -675,7 +673,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub DesligaSaídaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DesligaSaídaToolStripMenuItem.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         busca = "6. Desliga_Saída"
@@ -687,7 +685,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub ServoMotornToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ServoMotornToolStripMenuItem.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         busca = "7. Servo"
@@ -699,7 +697,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub AnalógicaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AnalógicaToolStripMenuItem.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         busca = "8. Analógica"
@@ -711,7 +709,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub DigitalToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DigitalToolStripMenuItem.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         busca = "9. Digital"
@@ -723,7 +721,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub PSaídasToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PSaídasToolStripMenuItem.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         busca = "10. P_Saídas"
@@ -735,7 +733,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub DescriçãoToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DescriçãoToolStripMenuItem1.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         ' Spaced-letter key with accented letters. It matches only if the manual has the same
@@ -749,7 +747,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub AbraSerialToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AbraSerialToolStripMenuItem.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         ' Numbered from 1 inside the serial section. It is found only because no earlier part of
@@ -763,7 +761,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub FecheSerialToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FecheSerialToolStripMenuItem.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         busca = "2. Feche_Serial"
@@ -775,7 +773,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub EnvieSerialToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EnvieSerialToolStripMenuItem.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         busca = "3. Envie_Serial"
@@ -787,7 +785,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub RecebaSerialToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RecebaSerialToolStripMenuItem.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         busca = "4. Receba_Serial"
@@ -799,7 +797,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub AtiveDigitaisAnalógicasToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AtiveDigitaisAnalógicasToolStripMenuItem.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         ' This key is a prefix and also matches longer headings such as "3. Ative
@@ -813,7 +811,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub DesativeDigitaisAnalógicasToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DesativeDigitaisAnalógicasToolStripMenuItem.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         ' Matching ignores case, and "4. Desative" does not occur inside "3. Ative", so the two
@@ -827,7 +825,7 @@ Public Class frmajuda
     End Sub
 
     Private Sub mCoresTexto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mCoresTexto.Click
-        p = rtbinstr.Find("INTER-S - Interpretador", 1, rtbinstr.TextLength, RichTextBoxFinds.None)
+        p = Math.Max(rtbinstr.Find("INTER-S - Interpretador", 0, rtbinstr.TextLength, RichTextBoxFinds.None), 0)
         rtbinstr.SelectionStart = p
         rtbinstr.SelectionLength = 0
         ' The number 4 is shared with Desative and Operador de caractere. Only the word after the

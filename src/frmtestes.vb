@@ -9,8 +9,12 @@ Public Class frmtestes
         ' The engine needs a language before it can run any statement, so this must come before
         ' ExecuteStatement.
         ScriptEngine.Language = "VBScript"
-        ' Script errors come back from this call as exceptions.
-        ScriptEngine.ExecuteStatement(txtcomando.Text)
+        ' Script errors come back from this call as exceptions, shown in a message box.
+        Try
+            ScriptEngine.ExecuteStatement(txtcomando.Text)
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
     End Sub
 
     Private Sub frmtestes_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -22,6 +26,5 @@ Public Class frmtestes
     End Sub
 
     Private Sub frmtestes_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
-        Me.Finalize()
     End Sub
 End Class

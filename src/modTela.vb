@@ -26,8 +26,8 @@ Module modTela
     Public Posicao_Anterior_Cursor, Origem_Cursor As Object
     Public NomePortaSerial As String
     Public BaudPortaSerial As Single
-    Public Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As Long, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Long) As Long
-    Public Declare Function Beep Lib "kernel32" (ByVal soundFrequency As Long, ByVal soundDuration As Long) As Long
+    Public Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As IntPtr, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As IntPtr
+    Public Declare Function Beep Lib "kernel32" (ByVal soundFrequency As Integer, ByVal soundDuration As Integer) As Integer
 
     Structure Aut_registro
         Dim n1 As String

@@ -15,6 +15,9 @@ Public Class AjudaTests
             topicos.Add(busca)
         Next
         Assert.Equal(62, topicos.Count)
+        ajuda.rtbinstr.Text = "INTER-S - Interpretador" & vbLf & "Arquivo/Abrir"
+        Evento(ajuda, "AbrirToolStripMenuItem_Click")
+        Assert.Equal(24, ajuda.rtbinstr.SelectionStart)
         ajuda.Close()
         Assert.False(ajuda.Visible)
         Evento(Editor(), "btnajuda_Click")

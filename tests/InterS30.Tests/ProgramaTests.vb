@@ -41,4 +41,23 @@ Public Class ProgramaTests
             If Not programa.HasExited Then programa.Kill()
         End Try
     End Sub
+
+    <Fact>
+    Sub Sair_e_desistir_de_salvar_deixa_o_programa_aberto()
+        Dim arquivo = IO.Path.Combine(IO.Path.GetTempPath(), "desiste.ALG3")
+        IO.File.WriteAllText(arquivo, "Rotina" & vbLf & "FimRotina" & vbLf)
+        Dim programa = Inicia(arquivo)
+        Try
+            Dim janela = Xdotool("search --sync --name ""Inter-S Vers.* \(desiste.ALG3\)""").Split(CChar(vbLf)).First()
+            ' Arquivo > Sair, Yes to saving, then Cancel in the save dialog.
+            Xdotool("mousemove --window " & janela & " 300 200 click 1 type x")
+            Xdotool("mousemove --window " & janela & " 50 14 sleep 0.5 click 1 sleep 0.5 mousemove --window " & janela & " 67 141 sleep 0.5 click 1")
+            Xdotool("key --window " & Xdotool("search --sync --name ""^Salvar arquivo$""").Split(CChar(vbLf)).First() & " Return")
+            Xdotool("key --window " & Xdotool("search --sync --name ""ALG3$""").Split(CChar(vbLf)).First() & " Escape")
+            Assert.False(programa.WaitForExit(3000))
+            Assert.Equal("Rotina" & vbLf & "FimRotina" & vbLf, IO.File.ReadAllText(arquivo))
+        Finally
+            If Not programa.HasExited Then programa.Kill()
+        End Try
+    End Sub
 End Class
