@@ -66,11 +66,8 @@ Partial Public Class FrmTela1
 
     ''' <summary>Drops the text from "//" outside quotes to the end of the line.</summary>
     Private Function Tira_Comentario(ByVal texto As String) As String
-        Dim dentro As Boolean = False
-        For X As Integer = 1 To Len(texto) - 1
-            If Mid(texto, X, 1) = Chr(34) Then dentro = Not dentro
-            If Not dentro And Mid(texto, X, 2) = "//" Then Return Trim(Strings.Left(texto, X - 1))
-        Next
+        Dim X As Integer = InStr_Fora_Aspas(texto, "//")
+        If X > 0 Then Return Trim(Strings.Left(texto, X - 1))
         Return texto
     End Function
 
