@@ -1,6 +1,5 @@
 Imports System.Data.OleDb
 Imports System.DBNull
-Imports RichTextBoxPrintCtrl
 Imports System.Drawing.Printing
 
 

@@ -1,6 +1,5 @@
 Imports System.IO.Ports
 Imports System.Security.Cryptography
-Imports RichTextBoxPrintCtrl
 Imports System.Drawing.Printing
 Imports System.Drawing.Drawing2D
 Imports System.Math

@@ -1,7 +1,6 @@
 Imports System
 Imports System.Drawing
 Imports System.Windows.Forms
-Imports RichTextBoxPrintCtrl
 Imports System.Drawing.Printing
 
 
