@@ -22,7 +22,7 @@ Public Class FrmINTERS
     Dim Xposant As Integer
     Dim Linha_Anterior As Integer
     Dim i As Integer
-    Dim mmm As String
+    Dim mensagem As String
     Dim fileReader As String
     Dim oneFontFamily As FontFamily
     Dim oneauxiliar As String
@@ -211,12 +211,12 @@ Public Class FrmINTERS
         ' The warning appears whenever the chosen name does not begin with "Courier", so it also
         ' appears when Consolas was found.
         If UCase(Trim(Strings.Left(nomefonte, 7))) <> "COURIER" Then
-            mmm = "Para que o Inter-S funcione adequadamente" & vbCrLf
-            mmm &= "instale a fonte 'Consolas' em seu sistema." & vbCrLf
-            mmm &= "Como esta fonte não foi encontrada, o Inter-S" & vbCrLf
-            mmm &= "utilizará uma fonte alternativa, que talvez" & vbCrLf
-            mmm &= "possa apresentar imperfeições de tela." & vbCrLf
-            MessageBox.Show(mmm, "Fonte não encontrada", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            mensagem = "Para que o Inter-S funcione adequadamente" & vbCrLf
+            mensagem &= "instale a fonte 'Consolas' em seu sistema." & vbCrLf
+            mensagem &= "Como esta fonte não foi encontrada, o Inter-S" & vbCrLf
+            mensagem &= "utilizará uma fonte alternativa, que talvez" & vbCrLf
+            mensagem &= "possa apresentar imperfeições de tela." & vbCrLf
+            MessageBox.Show(mensagem, "Fonte não encontrada", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End If
         ' Seeds VB's Rnd from the system timer.
         Randomize()
@@ -1290,7 +1290,7 @@ Public Class FrmINTERS
     ''' Closing the window goes through the same save prompt as Sair, then ends the process; a
     ''' cancelled save keeps the window open.
     ''' </summary>
-    Private Sub FrmINTERS_Closed(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub FrmINTERS_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         Call mnFim_Click(sender, e)
         ' Back here only when the save was cancelled: the window stays open.
         e.Cancel = True
