@@ -568,7 +568,7 @@ Public Class FrmINTERS
     Private Sub cmbbaud_TextChanged(sender As Object, e As EventArgs) Handles cmbbaud.TextChanged
         ' Val reads leading digits and gives 0 for text with none, e.g. "9600" gives 9600 and
         ' "abc" gives 0.
-        BaudPortaSerial = CSng(Val(cmbbaud.Text))
+        BaudPortaSerial = Val(cmbbaud.Text)
         txtalg.Focus()
     End Sub
 
@@ -875,13 +875,6 @@ Public Class FrmINTERS
 
         ' Work is done on the hidden txtaux copy and written back to txtalg once.
         txtaux.Text = txtalg.Text
-
-        MARG = margem_padrao
-        xalg = ""
-
-        XMARG = 0
-        XPOSI = Len(txtaux.Text)
-        INICIO = 1
 
         MARG = margem_padrao
         xalg = ""

@@ -63,14 +63,14 @@ Partial Public Class FrmTela1
 
                         ' The size is the text between the first "[" and the first "]", so "V[20]"
                         ' gives 20 and must fall within 1 to 100.
-                        I99 = Xdec(Mid(EXPR9, CInt(P9 + 1), CInt(P99 - P9 - 1)))
+                        I99 = Xdec(Mid(EXPR9, P9 + 1, P99 - P9 - 1))
                         If I99 < 1 Or I99 > 100 Then
                             A = errado(72, "", i)
 
                         Else
 
                             ' The name is everything before "["; anything after "]" is ignored.
-                            EXPR9 = Strings.Left(EXPR9, CInt(P9 - 1))
+                            EXPR9 = Strings.Left(EXPR9, P9 - 1)
 
                             If Not verifica_var(EXPR9) Then
                                 A = errado(8, EXPR9, i)
@@ -206,8 +206,8 @@ L0:
             Else
                 IND99 = IND99 + 1
 
-                PAR9(IND99) = Strings.Left(EXPR99, CInt(P9 - 1))
-                EXPR99 = Mid(EXPR99, CInt(P9 + 1), CInt(Len(EXPR99) - P9))
+                PAR9(IND99) = Strings.Left(EXPR99, P9 - 1)
+                EXPR99 = Mid(EXPR99, P9 + 1, Len(EXPR99) - P9)
 
             End If
 

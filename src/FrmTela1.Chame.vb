@@ -8,8 +8,7 @@ Partial Public Class FrmTela1
         Limpa_Tela()
         Escreva_Tela("Carregando " & EXPR9 & "...", 1, 1, COR_DEFINIDA)
         EXPR9 = Trim(EXPR9)
-        Dim texto = My.Computer.FileSystem.ReadAllText(EXPR9, System.Text.Encoding.Default)
-        txtaux.Text = texto
+        txtaux.Text = My.Computer.FileSystem.ReadAllText(EXPR9, System.Text.Encoding.Default)
 
         'Tira path
         Dim Pos As Integer

@@ -29,8 +29,6 @@ Partial Public Class FrmTela1
     End Sub
 
     Private Sub pctgrade_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pctgrade.MouseDown
-        Dim ccc As Integer
-
         ' The bitmap is created once, at the size pctTela has on the first of these events. Later
         ' size changes do not recreate it, so GetPixel needs the click to fall inside that size.
         ' FUNDO_DEFINIDO must index an entry of C_fundo.
@@ -41,7 +39,6 @@ Partial Public Class FrmTela1
             GTela.Clear(fundo)
 
             GTela.SmoothingMode = SmoothingMode.HighQuality
-            GTela.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
             GTela.TextRenderingHint = Drawing.Text.TextRenderingHint.ClearTypeGridFit
             GTela.InterpolationMode = InterpolationMode.HighQualityBicubic
             primeiravez = False
@@ -84,8 +81,7 @@ Partial Public Class FrmTela1
         modTela.Yclicado = Zero_aux - Y_aux
         ' Only an exact ARGB match with one of the named colours below sets Corclicada. Any other
         ' colour leaves it as it was, which is the empty string after a mouse-up.
-        ccc = Gbitmap.GetPixel(e.X, e.Y).ToArgb()
-        Select Case ccc
+        Select Case Gbitmap.GetPixel(e.X, e.Y).ToArgb()
 
             Case System.Drawing.Color.Black.ToArgb   'preto
                 modTela.Corclicada = "preto"
@@ -125,8 +121,6 @@ Partial Public Class FrmTela1
     End Sub
 
     Private Sub pctTela_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pctTela.MouseDown
-        Dim ccc As Integer
-
         If primeiravez = True Then
             Gbitmap = New Bitmap(pctTela.Width, pctTela.Height, Imaging.PixelFormat.Format32bppRgb)
             GTela = Graphics.FromImage(Gbitmap)
@@ -134,7 +128,6 @@ Partial Public Class FrmTela1
             GTela.Clear(fundo)
 
             GTela.SmoothingMode = SmoothingMode.HighQuality
-            GTela.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
             GTela.TextRenderingHint = Drawing.Text.TextRenderingHint.ClearTypeGridFit
             GTela.InterpolationMode = InterpolationMode.HighQualityBicubic
             primeiravez = False
@@ -169,8 +162,7 @@ Partial Public Class FrmTela1
         Zero_aux = (Yescala * YCENTRO) / (YMAX / 2)
         yy = Format(Zero_aux - Y_aux, "##0")
         modTela.Yclicado = Zero_aux - Y_aux
-        ccc = Gbitmap.GetPixel(e.X, e.Y).ToArgb()
-        Select Case ccc
+        Select Case Gbitmap.GetPixel(e.X, e.Y).ToArgb()
 
             Case System.Drawing.Color.Black.ToArgb   'preto
                 modTela.Corclicada = "preto"
@@ -234,7 +226,6 @@ Partial Public Class FrmTela1
             GTela.Clear(fundo)
 
             GTela.SmoothingMode = SmoothingMode.HighQuality
-            GTela.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
             GTela.TextRenderingHint = Drawing.Text.TextRenderingHint.ClearTypeGridFit
             GTela.InterpolationMode = InterpolationMode.HighQualityBicubic
             primeiravez = False

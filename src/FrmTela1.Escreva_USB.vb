@@ -13,7 +13,6 @@ Partial Public Class FrmTela1
     ''' becomes "-0.5" and ".5" becomes "0.5". Always returns True.
     ''' </summary>
     Public Function escreva(ByVal elinha As Object, ByVal ecoluna As Object, ByVal etexto As Object, ByVal ecor As Object) As Object
-        Dim b As Object
         Dim d As Object = 0
         ' The length check guarantees a second character, which the digit test reads even when the
         ' first character is not a dot, because And does not short-circuit.
@@ -30,12 +29,11 @@ Partial Public Class FrmTela1
             End If
         End If
         Escreva_Tela(etexto, elinha, ecoluna, ecor)
-        b = True
         ' The inserted zero makes the text one character longer, and d adds that character to the
         ' column count.
         COLUNA9 = COLUNA9 + d
         COLUNATUAL = COLUNA9
-        Return b
+        Return True
     End Function
 
     ''' <summary>

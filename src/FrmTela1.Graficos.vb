@@ -92,7 +92,6 @@ Partial Public Class FrmTela1
                 fundo = C_fundo(FUNDO_DEFINIDO)
                 GTela.Clear(fundo)
                 GTela.SmoothingMode = SmoothingMode.HighQuality
-                GTela.SmoothingMode = SmoothingMode.HighQuality
                 GTela.TextRenderingHint = Drawing.Text.TextRenderingHint.ClearTypeGridFit
                 GTela.InterpolationMode = InterpolationMode.HighQualityBicubic
                 primeiravez = False
@@ -161,7 +160,6 @@ Partial Public Class FrmTela1
                 GTela = Graphics.FromImage(Gbitmap)
                 fundo = C_fundo(FUNDO_DEFINIDO)
                 GTela.Clear(fundo)
-                GTela.SmoothingMode = SmoothingMode.HighQuality
                 GTela.SmoothingMode = SmoothingMode.HighQuality
                 GTela.TextRenderingHint = Drawing.Text.TextRenderingHint.ClearTypeGridFit
                 GTela.InterpolationMode = InterpolationMode.HighQualityBicubic
@@ -297,7 +295,6 @@ Partial Public Class FrmTela1
                 GTela = Graphics.FromImage(Gbitmap)
                 fundo = C_fundo(FUNDO_DEFINIDO)
                 GTela.Clear(fundo)
-                GTela.SmoothingMode = SmoothingMode.HighQuality
                 GTela.SmoothingMode = SmoothingMode.HighQuality
                 GTela.TextRenderingHint = Drawing.Text.TextRenderingHint.ClearTypeGridFit
                 GTela.InterpolationMode = InterpolationMode.HighQualityBicubic
@@ -441,7 +438,6 @@ Partial Public Class FrmTela1
                 GTela = Graphics.FromImage(Gbitmap)
                 fundo = C_fundo(FUNDO_DEFINIDO)
                 GTela.Clear(fundo)
-                GTela.SmoothingMode = SmoothingMode.HighQuality
                 GTela.SmoothingMode = SmoothingMode.HighQuality
                 GTela.TextRenderingHint = Drawing.Text.TextRenderingHint.ClearTypeGridFit
                 GTela.InterpolationMode = InterpolationMode.HighQualityBicubic
@@ -601,7 +597,6 @@ Partial Public Class FrmTela1
                 GTela = Graphics.FromImage(Gbitmap)
                 fundo = C_fundo(FUNDO_DEFINIDO)
                 GTela.Clear(fundo)
-                GTela.SmoothingMode = SmoothingMode.HighQuality
                 GTela.SmoothingMode = SmoothingMode.HighQuality
                 GTela.TextRenderingHint = Drawing.Text.TextRenderingHint.ClearTypeGridFit
                 GTela.InterpolationMode = InterpolationMode.HighQualityBicubic

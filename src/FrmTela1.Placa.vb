@@ -49,7 +49,7 @@ Partial Public Class FrmTela1
             End If
 
             MSComm1.PortName = NomePortaSerial
-            MSComm1.BaudRate = Val(BaudPortaSerial)
+            MSComm1.BaudRate = BaudPortaSerial
             If MSComm1.IsOpen Then MSComm1.Close()
             ' Open throws if the port is absent or in use, and this function does not handle that
             ' exception.

@@ -56,8 +56,7 @@ Partial Public Class FrmTela1
                         ' The last character is read before rec.valor is trimmed on the next
                         ' lines. It is repainted together with the cursor in the background color
                         ' to erase both, and then the cursor is drawn one column back.
-                        Dim aaa = Microsoft.VisualBasic.Right(rec.valor, 1) + "_"
-                        Call Escreva_Tela(aaa, LINHA9, COLUNATUAL, FUNDO_LETRA_DEFINIDO)
+                        Call Escreva_Tela(Microsoft.VisualBasic.Right(rec.valor, 1) + "_", LINHA9, COLUNATUAL, FUNDO_LETRA_DEFINIDO)
                         Call Escreva_Tela("_", LINHA9, COLUNATUAL, COR_DEFINIDA)
                         ' After the decrement, xcolatual equals the number of characters to keep.
                         ' This keeps rec.valor in step with the visible column.
@@ -346,7 +345,6 @@ erro_Load:
             fundo = C_fundo(FUNDO_DEFINIDO)
             GTela.Clear(fundo)
             GTela.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
-            GTela.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
             GTela.TextRenderingHint = Drawing.Text.TextRenderingHint.ClearTypeGridFit
             GTela.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
             primeiravez = False
@@ -385,21 +383,16 @@ erro_Load:
             fundo = C_fundo(FUNDO_LETRA_DEFINIDO)
             GTela.Clear(fundo)
             GTela.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
-            GTela.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
             GTela.TextRenderingHint = Drawing.Text.TextRenderingHint.ClearTypeGridFit
             GTela.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
             primeiravez = False
         Else
         End If
-        Dim fx As Integer
-        Dim fy As Integer
-        fx = egrafx
-        fy = egrafy
         ' Maps graph units to pixels with the origin at the canvas center and y pointing up. With
         ' a 500x400 canvas, Xescala 25 and Yescala 20 both give 10 px per unit, so (3, 2) lands at
         ' (280, 180).
-        X_aux = XCENTRO + fx * ((XMAX - XCENTRO) / Xescala)
-        Y_aux = YCENTRO - fy * ((YMAX - YCENTRO) / Yescala)
+        X_aux = XCENTRO + egrafx * ((XMAX - XCENTRO) / Xescala)
+        Y_aux = YCENTRO - egrafy * ((YMAX - YCENTRO) / Yescala)
 
         letra = C_letra(ecor)
         GTela.DrawString(etext, New Font(INTERS_Fonte, 12), New System.Drawing.SolidBrush(letra), X_aux, Y_aux)
@@ -411,7 +404,6 @@ erro_Load:
             GTela = Graphics.FromImage(Gbitmap)
             fundo = C_fundo(FUNDO_DEFINIDO)
             GTela.Clear(fundo)
-            GTela.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
             GTela.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
             GTela.TextRenderingHint = Drawing.Text.TextRenderingHint.ClearTypeGridFit
             GTela.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
@@ -449,7 +441,6 @@ erro_Load:
         GTela = Graphics.FromImage(Gbitmap)
         fundo = C_fundo(FUNDO_DEFINIDO)
         GTela.Clear(fundo)
-        GTela.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
         GTela.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
         GTela.TextRenderingHint = Drawing.Text.TextRenderingHint.ClearTypeGridFit
         GTela.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
