@@ -75,19 +75,19 @@ Partial Public Class FrmTela1
     ''' </summary>
     Protected Overrides Function ProcessCmdKey(ByRef msg As Message, keyData As Keys) As Boolean
         If keyData = Keys.Up Then
-            teclaf = 38
+            teclaf = Keys.Up
             'Valor ASCII da seta para cima
             Return True
         ElseIf keyData = Keys.Down Then
-            teclaf = 40
+            teclaf = Keys.Down
             'Valor ASCII da seta para baixo
             Return True
         ElseIf keyData = Keys.Left Then
-            teclaf = 37
+            teclaf = Keys.Left
             'Valor ASCII da seta para esquerda
             Return True
         ElseIf keyData = Keys.Right Then
-            teclaf = 39
+            teclaf = Keys.Right
             'Valor ASCII da seta para direita
             Return True
         End If
