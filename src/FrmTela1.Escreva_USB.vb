@@ -313,7 +313,7 @@ L0:
         FrmINTERS.Show()
         Me.Close()
     End Sub
-    Private Sub PCTtela_MouseMove(sender As Object, e As MouseEventArgs) Handles pctTela.MouseMove
+    Private Sub pctTela_MouseMove(sender As Object, e As MouseEventArgs) Handles pctTela.MouseMove
 
         'Efetua os comculos para a mudanca de escala do grafico
         X_aux = Xescala * e.X / (XMAX / 2)
@@ -335,7 +335,7 @@ L0:
     End Sub
 
     ''' <summary>
-    ''' Same mapping as PCTtela_MouseMove, so the grid and the drawing report the same coordinate.
+    ''' Same mapping as pctTela_MouseMove, so the grid and the drawing report the same coordinate.
     ''' Change both together.
     ''' </summary>
     Private Sub pctgrade_MouseMove(sender As Object, e As MouseEventArgs) Handles pctgrade.MouseMove

@@ -125,7 +125,7 @@ Public Class EditorTests
     Sub Mouse_na_tela_de_execucao()
         Executa("Rotina" & vbLf & "Declare Arranjo V[2] Numerico" & vbLf & "Pausa" & vbLf & "V[2] = Yclick" & vbLf & "FimRotina")
         Dim tela = Programa.Tela()
-        Chama(tela, "PCTtela_MouseMove", tela, New MouseEventArgs(MouseButtons.None, 0, CInt(tela.pctTela.Width / 2), CInt(tela.pctTela.Height / 2), 0))
+        Chama(tela, "pctTela_MouseMove", tela, New MouseEventArgs(MouseButtons.None, 0, CInt(tela.pctTela.Width / 2), CInt(tela.pctTela.Height / 2), 0))
         Assert.Equal("Escala da grade: 1:1   |   Coordenada: (0 , 0)", tela.lblcoordenada.Text)
         Chama(tela, "pctTela_MouseDown", tela, New MouseEventArgs(MouseButtons.Left, 1, CInt(tela.pctTela.Width / 2), 10, 0))
         Assert.StartsWith("Ponto clicado: 0 , ", tela.lblclicado.Text)
